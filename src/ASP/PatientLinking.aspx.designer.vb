@@ -97,7 +97,7 @@ Namespace ASP
             parser.AddParsedSubObject(jqueryLink)
             recordLink = __BuildControl__control7()
             parser.AddParsedSubObject(recordLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 37328, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 82, True))
             Return ctrl
         End Function
 
@@ -287,7 +287,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control10(ByVal container As Control)
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(37328, 2742, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(82, 1085, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -435,7 +435,7 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control15() As HtmlSelect
-            Dim ctrl As New HtmlSelect()
+            Dim ctrl As New ListItemsHtmlSelect()
             ctrl.TemplateControl = Me
             ctrl.Name = "cmbRelation"
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "Mandatory")
@@ -931,7 +931,7 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control50() As HtmlSelect
-            Dim ctrl As New HtmlSelect()
+            Dim ctrl As New ListItemsHtmlSelect()
             ctrl.Name = "cmbfooterRelation"
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "Mandatory")
             ctrl.ID = "cmbfooterRelation"
@@ -1007,7 +1007,7 @@ Namespace ASP
             Dim txtfooterAddress, txtfooterMobile As HtmlInputText
             Dim relationCell As HtmlTableCell
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(40070, 260, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1167, 210, True))
             hidFooterEntryDate = __BuildControl__control41()
             parser.AddParsedSubObject(hidFooterEntryDate)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width:15%;"">" & vbCrLf & "                                                        "))
@@ -1040,7 +1040,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td>" & vbCrLf & "                                                      "))
             hidFootItemSlno = __BuildControl__control62()
             parser.AddParsedSubObject(hidFootItemSlno)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(40330, 588, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1377, 207, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1087,7 +1087,7 @@ Namespace ASP
             Dim addressField As HtmlInputHidden
             Dim searchButton As Button
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(40918, 2362, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1584, 1307, True))
             patientIdBox = __BuildControltxtPatientID()
             parser.AddParsedSubObject(patientIdBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                             <td style=""width: 26%;"">" & vbCrLf & "                                                    "))
@@ -1140,7 +1140,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control63(ByVal container As Control)
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(43280, 2630, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2891, 1014, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1426,13 +1426,13 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
             searchDiv = __BuildControldivPatSearch()
             parser.AddParsedSubObject(searchDiv)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(45910, 390, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3905, 327, True))
             closeImage = __BuildControlImgClose()
             parser.AddParsedSubObject(closeImage)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(46300, 325, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4232, 149, True))
             searchRepeater = __BuildControlrptPatientSearch()
             parser.AddParsedSubObject(searchRepeater)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(46625, 808, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4381, 349, True))
             okButton = __BuildControlbtnOK()
             parser.AddParsedSubObject(okButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            <td>" & vbCrLf & "                                            "))
@@ -1441,7 +1441,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
             hasValueField = __BuildControlhidHasValue()
             parser.AddParsedSubObject(hasValueField)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(47433, 304, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4730, 261, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1484,7 +1484,6 @@ Namespace ASP
             UpdatePanel1 = ctrl
             ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control9))
             ctrl.ID = "UpdatePanel1"
-            CType(ctrl, IAttributeAccessor).SetAttribute("style", "height:100%")
             __BuildControl__control76(ctrl.Triggers)
             Return ctrl
         End Function
@@ -1522,7 +1521,7 @@ Namespace ASP
         Private Sub __BuildControl__control80(ByVal container As Control)
             Dim saveButton, closeButton As Button
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(47737, 510, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4991, 203, True))
             saveButton = __BuildControlbtSave()
             parser.AddParsedSubObject(saveButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </td>" & vbCrLf & "                    <td>" & vbCrLf & "                     "))
@@ -1550,7 +1549,7 @@ Namespace ASP
             Dim progress As UpdateProgress
             Dim mainPanel, buttonPanel As UpdatePanel
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(48247, 658, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5194, 54, True))
             scriptManager = __BuildControlScriptManager1()
             parser.AddParsedSubObject(scriptManager)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "   " & vbCrLf & "    " & vbCrLf & "        <div class=""TitleDisplay"">" & vbCrLf & "            Patient Linking</div>" & vbCrLf & "       " & vbCrLf & "                        "))
