@@ -12,6 +12,14 @@ cd "$top"
 
 dotnet build src/App.vbproj -nologo -v q
 
+# jQuery and jQuery UI from the npm registry, where the page links them.
+npm ci --no-audit --no-fund --silent
+mkdir -p src/js src/jqueryui/js src/jqueryui/css/cupertino
+cp node_modules/jquery/jquery.min.js src/js/
+cp node_modules/jquery-ui-dist/jquery-ui.min.js src/jqueryui/js/
+cp node_modules/jquery-ui-themes/themes/cupertino/jquery-ui.css src/jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css
+cp -r node_modules/jquery-ui-themes/themes/cupertino/images src/jqueryui/css/cupertino/
+
 # PostgreSQL: Debian's cluster, started as its own user; the role, database and schema
 # that web.config's connection string names.
 read -r pgver pgcluster pgport pgstatus _ < <(pg_lsclusters -h | head -n 1)

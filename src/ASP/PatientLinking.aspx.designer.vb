@@ -97,7 +97,7 @@ Namespace ASP
             parser.AddParsedSubObject(jqueryLink)
             recordLink = __BuildControl__control7()
             parser.AddParsedSubObject(recordLink)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 82, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 3662, True))
             Return ctrl
         End Function
 
@@ -287,7 +287,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control10(ByVal container As Control)
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(82, 1085, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3662, 1085, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1007,7 +1007,7 @@ Namespace ASP
             Dim txtfooterAddress, txtfooterMobile As HtmlInputText
             Dim relationCell As HtmlTableCell
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1167, 210, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4747, 210, True))
             hidFooterEntryDate = __BuildControl__control41()
             parser.AddParsedSubObject(hidFooterEntryDate)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width:15%;"">" & vbCrLf & "                                                        "))
@@ -1040,7 +1040,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td>" & vbCrLf & "                                                      "))
             hidFootItemSlno = __BuildControl__control62()
             parser.AddParsedSubObject(hidFootItemSlno)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1377, 207, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4957, 207, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1087,7 +1087,7 @@ Namespace ASP
             Dim addressField As HtmlInputHidden
             Dim searchButton As Button
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1584, 1307, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5164, 1307, True))
             patientIdBox = __BuildControltxtPatientID()
             parser.AddParsedSubObject(patientIdBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                             <td style=""width: 26%;"">" & vbCrLf & "                                                    "))
@@ -1140,7 +1140,7 @@ Namespace ASP
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Sub __BuildControl__control63(ByVal container As Control)
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2891, 1014, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(6471, 1014, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1426,13 +1426,13 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
             searchDiv = __BuildControldivPatSearch()
             parser.AddParsedSubObject(searchDiv)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(3905, 327, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7485, 327, True))
             closeImage = __BuildControlImgClose()
             parser.AddParsedSubObject(closeImage)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4232, 149, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7812, 149, True))
             searchRepeater = __BuildControlrptPatientSearch()
             parser.AddParsedSubObject(searchRepeater)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4381, 349, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(7961, 349, True))
             okButton = __BuildControlbtnOK()
             parser.AddParsedSubObject(okButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            <td>" & vbCrLf & "                                            "))
@@ -1441,7 +1441,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
             hasValueField = __BuildControlhidHasValue()
             parser.AddParsedSubObject(hasValueField)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4730, 261, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8310, 261, True))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1521,7 +1521,7 @@ Namespace ASP
         Private Sub __BuildControl__control80(ByVal container As Control)
             Dim saveButton, closeButton As Button
             Dim parser As IParserAccessor = container
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4991, 203, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8571, 203, True))
             saveButton = __BuildControlbtSave()
             parser.AddParsedSubObject(saveButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </td>" & vbCrLf & "                    <td>" & vbCrLf & "                     "))
@@ -1549,7 +1549,7 @@ Namespace ASP
             Dim progress As UpdateProgress
             Dim mainPanel, buttonPanel As UpdatePanel
             Dim parser As IParserAccessor = ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5194, 54, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(8774, 54, True))
             scriptManager = __BuildControlScriptManager1()
             parser.AddParsedSubObject(scriptManager)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "   " & vbCrLf & "    " & vbCrLf & "        <div class=""TitleDisplay"">" & vbCrLf & "            Patient Linking</div>" & vbCrLf & "       " & vbCrLf & "                        "))
