@@ -453,13 +453,13 @@ Partial Public Class MRD_PatientLinking
                             End If
 
                             ' A kept row whose patient number equals the argument is marked
-                            ' removed and is not added to the rebuilt table.
+                            ' removed and stays in the rebuilt table, hidden, so that save sends it.
                             If e.CommandArgument <> CType(rptPatientLinking.Items(intAge).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
-                                drOrdersAvl("IsRemoved") = "N"
-                                dsOrdersAvl.Rows.Add(drOrdersAvl)
+                                drOrdersAvl("IsRemoved") = CType(rptPatientLinking.Items(intAge).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             Else
                                 drOrdersAvl("IsRemoved") = "Y"
                             End If
+                            dsOrdersAvl.Rows.Add(drOrdersAvl)
 
                         End If
                     Next

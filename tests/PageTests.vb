@@ -15,13 +15,15 @@ Public Class PageTests
     <Fact>
     Public Sub PickPatient_LoadsStoredRelativesAndEnablesAddressSearch()
         Dim patient As String = AddPatient("Ravi", "Male", 40)
-        Dim father As String = AddPatient("Suresh", "Male", 70)
+        Dim father As String = AddPatient("Suresh D'Souza", "Male", 70, "Flat 2 & 3, Lake Road")
         Link(patient, father, "FT")
 
         Dim page As PageSession = PageSession.OpenPatient(patient)
 
         Assert.Equal({father}, page.Rows())
         Assert.Equal({"Father"}, page.Rows("$hidRelation"))
+        Assert.Contains("<td title='Suresh D&#39;Souza' >", page.Html)
+        Assert.Contains("<td title='Flat 2 &amp; 3, Lake Road'>", page.Html)
         Assert.Equal({"02/01/2024"}, page.Rows("$hidEntryDate"))
         Assert.DoesNotMatch("id=""btnSearch""[^>]*disabled", page.Html)
     End Sub
@@ -30,13 +32,14 @@ Public Class PageTests
     Public Sub AddressSearch_ListsTheOtherPatientsAtTheAddress()
         Dim address As String = "Search " & Guid.NewGuid().ToString()
         Dim patient As String = AddPatient("Ravi", "Male", 40, address)
-        Dim neighbour As String = AddPatient("Lata", "Female", 38, address)
+        Dim neighbour As String = AddPatient("Lata D'Souza", "Female", 38, address)
         AddPatient("Elsewhere", "Female", 38)
 
         Dim page As PageSession = PageSession.OpenPatient(patient)
         page.Submit("btnSearch")
 
         Assert.Equal({neighbour}, page.Rows(repeater:="rptPatientSearch"))
+        Assert.Contains("<td title='Lata D&#39;Souza'>", page.Html)
         Assert.Contains("$('#divSearch').show();", page.Html)
     End Sub
 
@@ -91,7 +94,7 @@ Public Class PageTests
     End Sub
 
     <Fact>
-    Public Sub DeleteRow_TakesTheRowOutOfTheGrid()
+    Public Sub DeleteRow_TakesTheRowOutOfTheGrid_AndSaveUnlinksEveryDeletedRow()
         Dim patient As String = AddPatient("Ravi", "Male", 40)
         Dim father As String = AddPatient("Suresh", "Male", 70)
         Dim donor As String = AddPatient("Anil", "Male", 30)
@@ -102,6 +105,11 @@ Public Class PageTests
         page.ClickImage("imgDelete", page.Rows().IndexOf(father))
 
         Assert.Equal({donor}, page.Rows())
+        page.ClickImage("imgDelete")
+        Assert.Empty(page.Rows())
+        page.PostBack("btSave")
+        Assert.Contains("ShowSuccess();", page.Html)
+        Assert.Empty(Links(patient))
     End Sub
 
     <Fact>
