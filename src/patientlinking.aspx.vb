@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Globalization
 Imports System.Web
 Imports System.Web.UI
@@ -59,11 +58,7 @@ Partial Public Class MRD_PatientLinking
 
         Dim drOrdersAvl As DataRow
         Dim intAvl As Integer = 0
-        Dim pbBLL As PatientBLL
-        pbBLL = New PatientBLL
         Dim intAge As Integer = 0
-        Dim itemcount As Integer
-        itemcount = 0
 
         dsOrdersAvl.Columns.Add("SLno")
         dsOrdersAvl.Columns.Add("PatientNo")
@@ -126,9 +121,6 @@ Partial Public Class MRD_PatientLinking
                     CType(c.FindControl("cmbfooterRelation"), System.Web.UI.HtmlControls.HtmlSelect).Focus()
                     Exit Sub
                 End If
-
-                Dim searchAge As String
-                searchAge = CType(c.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
 
                 ' The age rules run only when both ages are present. A blank age on either side
                 ' skips them.
@@ -344,10 +336,6 @@ Partial Public Class MRD_PatientLinking
 
 
                     For intcounter = 0 To rptPatientLinking.Items.Count - 1
-                        Dim hidId As String
-
-                        hidId = CType(.Items(intcounter).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-
                         If e.CommandArgument = CType(.Items(intcounter).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
                             Dim c2 As Control = rptPatientLinking.Controls(rptPatientLinking.Controls.Count - 1).Controls(0)
                             'For checking the search id is already present in the footer row
@@ -545,7 +533,6 @@ Partial Public Class MRD_PatientLinking
         Dim lstmrdPL As New List(Of MRDPatientLInkingDTO)
         Dim mrdPLDTO As New MRDPatientLInkingDTO
         Dim mrdBLL As New MRDPatientLinkingBLL
-        Dim _genfun As New GenFunction
 
         Dim bCheck As Boolean = False
         Dim sRelation As String
