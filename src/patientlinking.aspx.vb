@@ -384,9 +384,7 @@ Partial Public Class MRD_PatientLinking
                             'Fill the datatable with existing Repeter Items 
                             drOrdersAvl = dsOrdersAvl.NewRow
                             intAvl = intAvl + 1
-                            ' DataTable column lookup ignores case, so "SlNo" here and
-                            ' "relationcode" below address the "SLno" and "RelationCode" columns.
-                            drOrdersAvl("SlNo") = intAvl
+                            drOrdersAvl("SLno") = intAvl
                             drOrdersAvl("PatientNo") = CType(.Items(intAge).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             drOrdersAvl("PatientName") = CType(.Items(intAge).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             drOrdersAvl("Gender") = CType(.Items(intAge).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
@@ -436,7 +434,7 @@ Partial Public Class MRD_PatientLinking
                                     End If
                                 End If
                             Else
-                                drOrdersAvl("relationcode") = CType(rptPatientLinking.Items(intAge).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intAge).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                                 drOrdersAvl("Relation") = CType(rptPatientLinking.Items(intAge).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             End If
 
