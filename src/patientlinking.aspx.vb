@@ -58,7 +58,7 @@ Partial Public Class MRD_PatientLinking
 
         Dim drOrdersAvl As DataRow
         Dim intAvl As Integer = 0
-        Dim intAge As Integer = 0
+        Dim intIndex As Integer = 0
 
         dsOrdersAvl.Columns.Add("SLno")
         dsOrdersAvl.Columns.Add("PatientNo")
@@ -127,35 +127,35 @@ Partial Public Class MRD_PatientLinking
                 If (CType(c.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value <> "") _
                                     And (txtAge.Value <> "") Then
 
-                    Dim dblSearchAge As Integer
-                    Dim dblAge As String
-                    Dim dblDiffAge As Integer
+                    Dim searchAge As Integer
+                    Dim patientAge As String
+                    Dim ageDifference As Integer
                     ' The hidden footer age must be a whole number, since assigning it to an
                     ' Integer throws on any other text.
-                    dblSearchAge = CType(c.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                    searchAge = CType(c.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                     ' The patient age text is cut at the first space and then before its last "Y".
                     ' For example "45Y 3M" gives "45Y" and then "45". The first token must contain
                     ' a Y, otherwise Substring(0, -1) throws.
-                    dblAge = txtAge.Value.Split(" ")(0)
-                    dblAge = dblAge.Substring(0, dblAge.LastIndexOf("Y"))
+                    patientAge = txtAge.Value.Split(" ")(0)
+                    patientAge = patientAge.Substring(0, patientAge.LastIndexOf("Y"))
 
                     ' For FT and MT the difference is relative minus patient. For CD it is patient
                     ' minus relative. For any other relation it stays 0 and is not used.
                     If (searchRelation = "FT" Or searchRelation = "MT") Then
-                        dblDiffAge = dblSearchAge - dblAge
+                        ageDifference = searchAge - patientAge
 
                     ElseIf (searchRelation = "CD") Then
-                        dblDiffAge = dblAge - dblSearchAge
+                        ageDifference = patientAge - searchAge
 
                     End If
 
                     ' A parent must be at least 13 years older than the patient. With a patient of
                     ' 20, a father of 32 gives 12 and is rejected, while 33 gives 13 and passes.
-                    If ((dblSearchAge < dblAge Or dblDiffAge < 13) And (searchRelation = "FT" Or searchRelation = "MT")) Then
+                    If ((searchAge < patientAge Or ageDifference < 13) And (searchRelation = "FT" Or searchRelation = "MT")) Then
                         RunScript("ShowError('Warning','Patient age does not match with the relative age');", False)
                         CType(c.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
-                    ElseIf searchRelation = "CD" And ((dblSearchAge > dblAge) Or (dblDiffAge < 13)) Then
+                    ElseIf searchRelation = "CD" And ((searchAge > patientAge) Or (ageDifference < 13)) Then
                         RunScript("ShowError('Warning','Patient age does not match with the relative age');", False)
                         CType(c.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                         Exit Sub
@@ -377,29 +377,29 @@ Partial Public Class MRD_PatientLinking
                 With rptPatientLinking
                     dsOrdersAvl.Clear()
 
-                    For intAge = 0 To rptPatientLinking.Items.Count - 1
+                    For intIndex = 0 To rptPatientLinking.Items.Count - 1
                         ' Rows whose SLno equals the command argument are left out of the rebuilt
                         ' table. The remaining rows get fresh serial numbers from 1.
-                        If e.CommandArgument <> CType(.Items(intAge).FindControl("hidSLno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
+                        If e.CommandArgument <> CType(.Items(intIndex).FindControl("hidSLno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
                             'Fill the datatable with existing Repeter Items 
                             drOrdersAvl = dsOrdersAvl.NewRow
                             intAvl = intAvl + 1
                             drOrdersAvl("SLno") = intAvl
-                            drOrdersAvl("PatientNo") = CType(.Items(intAge).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("PatientName") = CType(.Items(intAge).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Gender") = CType(.Items(intAge).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Age") = CType(.Items(intAge).FindControl("hidAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Address") = CType(.Items(intAge).FindControl("hidAddress"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("YearAge") = CType(.Items(intAge).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Mobile") = CType(.Items(intAge).FindControl("hidMobile"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("AgeGender") = CType(.Items(intAge).FindControl("hidAgeGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("EntryDate") = CType(.Items(intAge).FindControl("hidEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("PatientNo") = CType(.Items(intIndex).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("PatientName") = CType(.Items(intIndex).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("Gender") = CType(.Items(intIndex).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("Age") = CType(.Items(intIndex).FindControl("hidAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("Address") = CType(.Items(intIndex).FindControl("hidAddress"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("YearAge") = CType(.Items(intIndex).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("Mobile") = CType(.Items(intIndex).FindControl("hidMobile"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("AgeGender") = CType(.Items(intIndex).FindControl("hidAgeGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drOrdersAvl("EntryDate") = CType(.Items(intIndex).FindControl("hidEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             ' The row keeps its combo only while no relation has been picked. Once
                             ' a code is present it switches to text.
-                            drOrdersAvl("IsComboVisible") = CType(.Items(intAge).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible
+                            drOrdersAvl("IsComboVisible") = CType(.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible
 
-                            If CType(rptPatientLinking.Items(intAge).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible = True Then
-                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intAge).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
+                            If CType(rptPatientLinking.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible = True Then
+                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
 
                                 If drOrdersAvl("RelationCode") <> "" Then
                                     drOrdersAvl("IsComboVisible") = "False"
@@ -434,14 +434,14 @@ Partial Public Class MRD_PatientLinking
                                     End If
                                 End If
                             Else
-                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intAge).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                                drOrdersAvl("Relation") = CType(rptPatientLinking.Items(intAge).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intIndex).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                                drOrdersAvl("Relation") = CType(rptPatientLinking.Items(intIndex).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             End If
 
                             ' A kept row whose patient number equals the argument is marked
                             ' removed and stays in the rebuilt table, hidden, so that save sends it.
-                            If e.CommandArgument <> CType(rptPatientLinking.Items(intAge).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
-                                drOrdersAvl("IsRemoved") = CType(rptPatientLinking.Items(intAge).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            If e.CommandArgument <> CType(rptPatientLinking.Items(intIndex).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
+                                drOrdersAvl("IsRemoved") = CType(rptPatientLinking.Items(intIndex).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             Else
                                 drOrdersAvl("IsRemoved") = "Y"
                             End If
@@ -832,22 +832,22 @@ Partial Public Class MRD_PatientLinking
                 If (CType(rptPatientLinking.Items(intcount).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value <> "") _
                                     And (txtAge.Value <> "") Then
 
-                    Dim dblSearchAge As Integer
-                    Dim dblAge As String
+                    Dim searchAge As Integer
+                    Dim patientAge As String
 
-                    dblSearchAge = CType(rptPatientLinking.Items(intcount).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                    dblAge = txtAge.Value.Split(" ")(0)
-                    dblAge = dblAge.Substring(0, dblAge.LastIndexOf("Y"))
+                    searchAge = CType(rptPatientLinking.Items(intcount).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                    patientAge = txtAge.Value.Split(" ")(0)
+                    patientAge = patientAge.Substring(0, patientAge.LastIndexOf("Y"))
 
                     ' This check is weaker than the one in AddRow. A parent only must not be
                     ' younger, and a child must be strictly younger; there is no 13-year gap. With
                     ' a patient of 30, a father of 30 passes here but fails in AddRow.
-                    If dblSearchAge < dblAge And (searchRelation = "FT" Or searchRelation = "MT") Then
+                    If searchAge < patientAge And (searchRelation = "FT" Or searchRelation = "MT") Then
                         RunScript("ShowError('Warning','" & patientName & " age does not match with the relative age');", False)
                         CType(rptPatientLinking.Items(intcount).FindControl("imgEdit"), System.Web.UI.WebControls.ImageButton).Focus()
                         ValidateBeforeSave = False
                         Exit Function
-                    ElseIf searchRelation = "CD" And dblSearchAge >= dblAge Then
+                    ElseIf searchRelation = "CD" And searchAge >= patientAge Then
                         RunScript("ShowError('Warning','" & patientName & " age does not match with the relative age');", False)
                         CType(rptPatientLinking.Items(intcount).FindControl("imgEdit"), System.Web.UI.WebControls.ImageButton).Focus()
                         ValidateBeforeSave = False
