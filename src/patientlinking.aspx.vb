@@ -23,24 +23,24 @@ Partial Public Class MRD_PatientLinking
     End Sub
 
     Public Sub InitializeRepeater()
-        Dim dsOrdersAvl As DataTable
-        dsOrdersAvl = New DataTable
+        Dim dtPatients As DataTable
+        dtPatients = New DataTable
 
 
-        dsOrdersAvl.Columns.Add("SLno")
-        dsOrdersAvl.Columns.Add("PatientNo")
-        dsOrdersAvl.Columns.Add("PatientName")
-        dsOrdersAvl.Columns.Add("Gender")
-        dsOrdersAvl.Columns.Add("Age")
-        dsOrdersAvl.Columns.Add("Address")
-        dsOrdersAvl.Columns.Add("Mobile")
-        dsOrdersAvl.Columns.Add("Relation")
-        dsOrdersAvl.Columns.Add("RelationCode")
-        dsOrdersAvl.Columns.Add("EntryDate")
-        dsOrdersAvl.Columns.Add("IsComboVisible").DefaultValue = "False"
-        dsOrdersAvl.Columns.Add("IsRemoved").DefaultValue = "N"
+        dtPatients.Columns.Add("SLno")
+        dtPatients.Columns.Add("PatientNo")
+        dtPatients.Columns.Add("PatientName")
+        dtPatients.Columns.Add("Gender")
+        dtPatients.Columns.Add("Age")
+        dtPatients.Columns.Add("Address")
+        dtPatients.Columns.Add("Mobile")
+        dtPatients.Columns.Add("Relation")
+        dtPatients.Columns.Add("RelationCode")
+        dtPatients.Columns.Add("EntryDate")
+        dtPatients.Columns.Add("IsComboVisible").DefaultValue = "False"
+        dtPatients.Columns.Add("IsRemoved").DefaultValue = "N"
 
-        rptPatientLinking.DataSource = dsOrdersAvl
+        rptPatientLinking.DataSource = dtPatients
         rptPatientLinking.DataBind()
 
     End Sub
@@ -52,28 +52,28 @@ Partial Public Class MRD_PatientLinking
     Protected Sub rptPatientLinking_ItemCommand(source As Object, e As RepeaterCommandEventArgs) _
                                  Handles rptPatientLinking.ItemCommand
 
-        Dim dsOrdersAvl As DataTable
-        dsOrdersAvl = New DataTable
+        Dim dtPatients As DataTable
+        dtPatients = New DataTable
 
 
-        Dim drOrdersAvl As DataRow
-        Dim intAvl As Integer = 0
+        Dim drPatient As DataRow
+        Dim intSLno As Integer = 0
         Dim intIndex As Integer = 0
 
-        dsOrdersAvl.Columns.Add("SLno")
-        dsOrdersAvl.Columns.Add("PatientNo")
-        dsOrdersAvl.Columns.Add("PatientName")
-        dsOrdersAvl.Columns.Add("Gender")
-        dsOrdersAvl.Columns.Add("Age")
-        dsOrdersAvl.Columns.Add("YearAge")
-        dsOrdersAvl.Columns.Add("Address")
-        dsOrdersAvl.Columns.Add("Mobile")
-        dsOrdersAvl.Columns.Add("Relation")
-        dsOrdersAvl.Columns.Add("RelationCode")
-        dsOrdersAvl.Columns.Add("EntryDate")
-        dsOrdersAvl.Columns.Add("IsComboVisible")
-        dsOrdersAvl.Columns.Add("AgeGender")
-        dsOrdersAvl.Columns.Add("IsRemoved")
+        dtPatients.Columns.Add("SLno")
+        dtPatients.Columns.Add("PatientNo")
+        dtPatients.Columns.Add("PatientName")
+        dtPatients.Columns.Add("Gender")
+        dtPatients.Columns.Add("Age")
+        dtPatients.Columns.Add("YearAge")
+        dtPatients.Columns.Add("Address")
+        dtPatients.Columns.Add("Mobile")
+        dtPatients.Columns.Add("Relation")
+        dtPatients.Columns.Add("RelationCode")
+        dtPatients.Columns.Add("EntryDate")
+        dtPatients.Columns.Add("IsComboVisible")
+        dtPatients.Columns.Add("AgeGender")
+        dtPatients.Columns.Add("IsRemoved")
 
         Select Case e.CommandName
 
@@ -168,66 +168,66 @@ Partial Public Class MRD_PatientLinking
                 ' Existing items are copied in display order and serial numbers are reassigned
                 ' from 1.
                 With rptPatientLinking
-                    dsOrdersAvl.Clear()
+                    dtPatients.Clear()
                     For i = 0 To rptPatientLinking.Items.Count - 1
                         'Fill the datatable with existing Repeter Items
-                        drOrdersAvl = dsOrdersAvl.NewRow
-                        intAvl = intAvl + 1
-                        drOrdersAvl("SLno") = intAvl
-                        drOrdersAvl("PatientNo") = CType(.Items(i).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("PatientName") = CType(.Items(i).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("Gender") = CType(.Items(i).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("Age") = CType(.Items(i).FindControl("hidAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("Address") = CType(.Items(i).FindControl("hidAddress"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("Mobile") = CType(.Items(i).FindControl("hidMobile"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("Relation") = CType(.Items(i).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("RelationCode") = CType(.Items(i).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("EntryDate") = CType(.Items(i).FindControl("hidEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient = dtPatients.NewRow
+                        intSLno = intSLno + 1
+                        drPatient("SLno") = intSLno
+                        drPatient("PatientNo") = CType(.Items(i).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("PatientName") = CType(.Items(i).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("Gender") = CType(.Items(i).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("Age") = CType(.Items(i).FindControl("hidAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("Address") = CType(.Items(i).FindControl("hidAddress"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("Mobile") = CType(.Items(i).FindControl("hidMobile"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("Relation") = CType(.Items(i).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("RelationCode") = CType(.Items(i).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("EntryDate") = CType(.Items(i).FindControl("hidEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
 
                         ' When a row still shows its relation combo, the current pick replaces the
                         ' stored code and its display text. An unlisted code keeps the text read
                         ' from hidRelation.
                         If CType(.Items(i).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible = True Then
-                            drOrdersAvl("RelationCode") = CType(.Items(i).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
-                            If drOrdersAvl("RelationCode") = "FT" Then
-                                drOrdersAvl("Relation") = "Father"
+                            drPatient("RelationCode") = CType(.Items(i).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
+                            If drPatient("RelationCode") = "FT" Then
+                                drPatient("Relation") = "Father"
 
-                            ElseIf drOrdersAvl("RelationCode") = "MT" Then
-                                drOrdersAvl("Relation") = "Mother"
+                            ElseIf drPatient("RelationCode") = "MT" Then
+                                drPatient("Relation") = "Mother"
 
-                            ElseIf drOrdersAvl("RelationCode") = "WF" Then
-                                drOrdersAvl("Relation") = "Wife"
+                            ElseIf drPatient("RelationCode") = "WF" Then
+                                drPatient("Relation") = "Wife"
 
-                            ElseIf drOrdersAvl("RelationCode") = "CD" Then
-                                drOrdersAvl("Relation") = "Child"
+                            ElseIf drPatient("RelationCode") = "CD" Then
+                                drPatient("Relation") = "Child"
 
-                            ElseIf drOrdersAvl("RelationCode") = "UL" Then
-                                drOrdersAvl("Relation") = "Uncle"
+                            ElseIf drPatient("RelationCode") = "UL" Then
+                                drPatient("Relation") = "Uncle"
 
-                            ElseIf drOrdersAvl("RelationCode") = "SF" Then
-                                drOrdersAvl("Relation") = "Self"
+                            ElseIf drPatient("RelationCode") = "SF" Then
+                                drPatient("Relation") = "Self"
 
-                            ElseIf drOrdersAvl("RelationCode") = "HB" Then
-                                drOrdersAvl("Relation") = "Husband"
+                            ElseIf drPatient("RelationCode") = "HB" Then
+                                drPatient("Relation") = "Husband"
 
-                            ElseIf drOrdersAvl("RelationCode") = "DR" Then
-                                drOrdersAvl("Relation") = "Donor"
+                            ElseIf drPatient("RelationCode") = "DR" Then
+                                drPatient("Relation") = "Donor"
 
-                            ElseIf drOrdersAvl("RelationCode") = "SG" Then
-                                drOrdersAvl("Relation") = "Surrogate"
+                            ElseIf drPatient("RelationCode") = "SG" Then
+                                drPatient("Relation") = "Surrogate"
 
                             End If
                         End If
 
-                        drOrdersAvl("YearAge") = CType(.Items(i).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("YearAge") = CType(.Items(i).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                         ' After this rebind every existing row shows its relation as text instead
                         ' of the combo.
-                        drOrdersAvl("IsComboVisible") = "False"
+                        drPatient("IsComboVisible") = "False"
 
-                        drOrdersAvl("AgeGender") = CType(.Items(i).FindControl("hidAgeGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                        drOrdersAvl("IsRemoved") = CType(.Items(i).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("AgeGender") = CType(.Items(i).FindControl("hidAgeGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                        drPatient("IsRemoved") = CType(.Items(i).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
 
-                        dsOrdersAvl.Rows.Add(drOrdersAvl)
+                        dtPatients.Rows.Add(drPatient)
                     Next
                 End With
 
@@ -237,83 +237,83 @@ Partial Public Class MRD_PatientLinking
                 ' sAction "E" marks that the footer is updating a row already in the table rather
                 ' than adding one.
                 Dim sAction As String = ""
-                drOrdersAvl = dsOrdersAvl.NewRow
+                drPatient = dtPatients.NewRow
 
                 'Add the last row empty records
                 'If modified then update the record
-                If dsOrdersAvl.Select("PatientNo='" + FilterLiteral(CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").Count <> 0 And hdnMode.Value = "E" Then
+                If dtPatients.Select("PatientNo='" + FilterLiteral(CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").Count <> 0 And hdnMode.Value = "E" Then
                     ' This branch is reached when the footer patient is already listed and EditRow
                     ' set the mode. Clearing the mode makes the next add a normal add again.
                     hdnMode.Value = ""
 
                     ' FirstOrDefault returns the row already held by the table, so the assignments
                     ' below update it in place. That is why it is not added a second time.
-                    drOrdersAvl = dsOrdersAvl.Select("PatientNo='" + FilterLiteral(CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").FirstOrDefault
+                    drPatient = dtPatients.Select("PatientNo='" + FilterLiteral(CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").FirstOrDefault
 
                     sAction = "E"
-                ElseIf dsOrdersAvl.Select("PatientNo='" + FilterLiteral(CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").Count <> 0 Then
+                ElseIf dtPatients.Select("PatientNo='" + FilterLiteral(CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").Count <> 0 Then
                     ' Without edit mode, a patient number that is already listed is refused.
                     RunScript("ShowError('Warning','Patient already added');", False)
                     CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Focus()
                     Exit Sub
 
                 End If
-                drOrdersAvl("PatientNo") = CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value
-                drOrdersAvl("PatientName") = CType(c1.FindControl("txtfooterpatname"), System.Web.UI.HtmlControls.HtmlInputText).Value
-                drOrdersAvl("Gender") = CType(c1.FindControl("hidfooterGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                drOrdersAvl("Age") = CType(c1.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                drPatient("PatientNo") = CType(c1.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value
+                drPatient("PatientName") = CType(c1.FindControl("txtfooterpatname"), System.Web.UI.HtmlControls.HtmlInputText).Value
+                drPatient("Gender") = CType(c1.FindControl("hidfooterGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                drPatient("Age") = CType(c1.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
 
-                drOrdersAvl("Address") = CType(c1.FindControl("txtfooterAddress"), System.Web.UI.HtmlControls.HtmlInputText).Value
-                drOrdersAvl("Mobile") = CType(c1.FindControl("txtfooterMobile"), System.Web.UI.HtmlControls.HtmlInputText).Value
+                drPatient("Address") = CType(c1.FindControl("txtfooterAddress"), System.Web.UI.HtmlControls.HtmlInputText).Value
+                drPatient("Mobile") = CType(c1.FindControl("txtfooterMobile"), System.Web.UI.HtmlControls.HtmlInputText).Value
 
-                drOrdersAvl("RelationCode") = CType(c1.FindControl("cmbfooterRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
-                If drOrdersAvl("RelationCode") = "FT" Then
-                    drOrdersAvl("Relation") = "Father"
+                drPatient("RelationCode") = CType(c1.FindControl("cmbfooterRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
+                If drPatient("RelationCode") = "FT" Then
+                    drPatient("Relation") = "Father"
 
-                ElseIf drOrdersAvl("RelationCode") = "MT" Then
-                    drOrdersAvl("Relation") = "Mother"
+                ElseIf drPatient("RelationCode") = "MT" Then
+                    drPatient("Relation") = "Mother"
 
-                ElseIf drOrdersAvl("RelationCode") = "WF" Then
-                    drOrdersAvl("Relation") = "Wife"
+                ElseIf drPatient("RelationCode") = "WF" Then
+                    drPatient("Relation") = "Wife"
 
-                ElseIf drOrdersAvl("RelationCode") = "CD" Then
-                    drOrdersAvl("Relation") = "Child"
+                ElseIf drPatient("RelationCode") = "CD" Then
+                    drPatient("Relation") = "Child"
 
-                ElseIf drOrdersAvl("RelationCode") = "UL" Then
-                    drOrdersAvl("Relation") = "Uncle"
+                ElseIf drPatient("RelationCode") = "UL" Then
+                    drPatient("Relation") = "Uncle"
 
-                ElseIf drOrdersAvl("RelationCode") = "SF" Then
-                    drOrdersAvl("Relation") = "Self"
+                ElseIf drPatient("RelationCode") = "SF" Then
+                    drPatient("Relation") = "Self"
 
-                ElseIf drOrdersAvl("RelationCode") = "HB" Then
-                    drOrdersAvl("Relation") = "Husband"
+                ElseIf drPatient("RelationCode") = "HB" Then
+                    drPatient("Relation") = "Husband"
 
-                ElseIf drOrdersAvl("RelationCode") = "DR" Then
-                    drOrdersAvl("Relation") = "Donor"
+                ElseIf drPatient("RelationCode") = "DR" Then
+                    drPatient("Relation") = "Donor"
 
-                ElseIf drOrdersAvl("RelationCode") = "SG" Then
-                    drOrdersAvl("Relation") = "Surrogate"
+                ElseIf drPatient("RelationCode") = "SG" Then
+                    drPatient("Relation") = "Surrogate"
 
                 End If
 
                 ' YearAge takes the numeric footer age used by the age rules. AgeGender (below)
                 ' takes the visible footer age text.
-                drOrdersAvl("YearAge") = CType(c1.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                drPatient("YearAge") = CType(c1.FindControl("hidfooterAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                 ' A new row is added before its remaining fields are set. The table holds the same
                 ' row object, so the later assignments still reach it.
-                If drOrdersAvl("PatientNo") <> "" And sAction <> "E" Then
-                    dsOrdersAvl.Rows.Add(drOrdersAvl)
+                If drPatient("PatientNo") <> "" And sAction <> "E" Then
+                    dtPatients.Rows.Add(drPatient)
 
                 End If
-                drOrdersAvl("EntryDate") = CType(c1.FindControl("hidFooterEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                drOrdersAvl("IsComboVisible") = "False"
+                drPatient("EntryDate") = CType(c1.FindControl("hidFooterEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                drPatient("IsComboVisible") = "False"
 
-                drOrdersAvl("AgeGender") = CType(c1.FindControl("txtfooterAge"), System.Web.UI.HtmlControls.HtmlInputText).Value
-                drOrdersAvl("IsRemoved") = "N"
+                drPatient("AgeGender") = CType(c1.FindControl("txtfooterAge"), System.Web.UI.HtmlControls.HtmlInputText).Value
+                drPatient("IsRemoved") = "N"
 
                 c1 = Nothing
 
-                rptPatientLinking.DataSource = dsOrdersAvl
+                rptPatientLinking.DataSource = dtPatients
                 rptPatientLinking.DataBind()
 
                 ViewState("Added") = "Y"
@@ -329,7 +329,7 @@ Partial Public Class MRD_PatientLinking
                 hdnMode.Value = "E"
                 Dim intcounter As Integer
                 With rptPatientLinking
-                    dsOrdersAvl.Clear()
+                    dtPatients.Clear()
                     ' The footer patient ID is disabled on the client so that the edited row keeps
                     ' its patient number as its key.
                     RunScript("$('#rptPatientLinking_txtfooterPatId').attr('disabled', true);", False)
@@ -340,7 +340,7 @@ Partial Public Class MRD_PatientLinking
                             Dim c2 As Control = rptPatientLinking.Controls(rptPatientLinking.Controls.Count - 1).Controls(0)
                             'For checking the search id is already present in the footer row
 
-                            If dsOrdersAvl.Select("PatientNo='" + FilterLiteral(CType(c2.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").Count = 0 Then
+                            If dtPatients.Select("PatientNo='" + FilterLiteral(CType(c2.FindControl("txtfooterPatId"), System.Web.UI.HtmlControls.HtmlInputText).Value) + "'").Count = 0 Then
 
                                 ' The footer is filled from the chosen row's hidden fields so that
                                 ' AddRow can read the edited values back from the footer.
@@ -375,82 +375,82 @@ Partial Public Class MRD_PatientLinking
             Case "DeleteRow"
 
                 With rptPatientLinking
-                    dsOrdersAvl.Clear()
+                    dtPatients.Clear()
 
                     For intIndex = 0 To rptPatientLinking.Items.Count - 1
                         ' Rows whose SLno equals the command argument are left out of the rebuilt
                         ' table. The remaining rows get fresh serial numbers from 1.
                         If e.CommandArgument <> CType(.Items(intIndex).FindControl("hidSLno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
                             'Fill the datatable with existing Repeter Items 
-                            drOrdersAvl = dsOrdersAvl.NewRow
-                            intAvl = intAvl + 1
-                            drOrdersAvl("SLno") = intAvl
-                            drOrdersAvl("PatientNo") = CType(.Items(intIndex).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("PatientName") = CType(.Items(intIndex).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Gender") = CType(.Items(intIndex).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Age") = CType(.Items(intIndex).FindControl("hidAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Address") = CType(.Items(intIndex).FindControl("hidAddress"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("YearAge") = CType(.Items(intIndex).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("Mobile") = CType(.Items(intIndex).FindControl("hidMobile"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("AgeGender") = CType(.Items(intIndex).FindControl("hidAgeGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                            drOrdersAvl("EntryDate") = CType(.Items(intIndex).FindControl("hidEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient = dtPatients.NewRow
+                            intSLno = intSLno + 1
+                            drPatient("SLno") = intSLno
+                            drPatient("PatientNo") = CType(.Items(intIndex).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("PatientName") = CType(.Items(intIndex).FindControl("hidPatientName"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("Gender") = CType(.Items(intIndex).FindControl("hidGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("Age") = CType(.Items(intIndex).FindControl("hidAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("Address") = CType(.Items(intIndex).FindControl("hidAddress"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("YearAge") = CType(.Items(intIndex).FindControl("hidYearAge"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("Mobile") = CType(.Items(intIndex).FindControl("hidMobile"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("AgeGender") = CType(.Items(intIndex).FindControl("hidAgeGender"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                            drPatient("EntryDate") = CType(.Items(intIndex).FindControl("hidEntryDate"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             ' The row keeps its combo only while no relation has been picked. Once
                             ' a code is present it switches to text.
-                            drOrdersAvl("IsComboVisible") = CType(.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible
+                            drPatient("IsComboVisible") = CType(.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible
 
                             If CType(rptPatientLinking.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Visible = True Then
-                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
+                                drPatient("RelationCode") = CType(rptPatientLinking.Items(intIndex).FindControl("cmbRelation"), System.Web.UI.HtmlControls.HtmlSelect).Value
 
-                                If drOrdersAvl("RelationCode") <> "" Then
-                                    drOrdersAvl("IsComboVisible") = "False"
+                                If drPatient("RelationCode") <> "" Then
+                                    drPatient("IsComboVisible") = "False"
 
-                                    If drOrdersAvl("RelationCode") = "FT" Then
-                                        drOrdersAvl("Relation") = "Father"
+                                    If drPatient("RelationCode") = "FT" Then
+                                        drPatient("Relation") = "Father"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "MT" Then
-                                        drOrdersAvl("Relation") = "Mother"
+                                    ElseIf drPatient("RelationCode") = "MT" Then
+                                        drPatient("Relation") = "Mother"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "WF" Then
-                                        drOrdersAvl("Relation") = "Wife"
+                                    ElseIf drPatient("RelationCode") = "WF" Then
+                                        drPatient("Relation") = "Wife"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "CD" Then
-                                        drOrdersAvl("Relation") = "Child"
+                                    ElseIf drPatient("RelationCode") = "CD" Then
+                                        drPatient("Relation") = "Child"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "UL" Then
-                                        drOrdersAvl("Relation") = "Uncle"
+                                    ElseIf drPatient("RelationCode") = "UL" Then
+                                        drPatient("Relation") = "Uncle"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "SF" Then
-                                        drOrdersAvl("Relation") = "Self"
+                                    ElseIf drPatient("RelationCode") = "SF" Then
+                                        drPatient("Relation") = "Self"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "HB" Then
-                                        drOrdersAvl("Relation") = "Husband"
+                                    ElseIf drPatient("RelationCode") = "HB" Then
+                                        drPatient("Relation") = "Husband"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "DR" Then
-                                        drOrdersAvl("Relation") = "Donor"
+                                    ElseIf drPatient("RelationCode") = "DR" Then
+                                        drPatient("Relation") = "Donor"
 
-                                    ElseIf drOrdersAvl("RelationCode") = "SG" Then
-                                        drOrdersAvl("Relation") = "Surrogate"
+                                    ElseIf drPatient("RelationCode") = "SG" Then
+                                        drPatient("Relation") = "Surrogate"
 
                                     End If
                                 End If
                             Else
-                                drOrdersAvl("RelationCode") = CType(rptPatientLinking.Items(intIndex).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                                drOrdersAvl("Relation") = CType(rptPatientLinking.Items(intIndex).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                                drPatient("RelationCode") = CType(rptPatientLinking.Items(intIndex).FindControl("hidRelationCode"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                                drPatient("Relation") = CType(rptPatientLinking.Items(intIndex).FindControl("hidRelation"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             End If
 
                             ' A kept row whose patient number equals the argument is marked
                             ' removed and stays in the rebuilt table, hidden, so that save sends it.
                             If e.CommandArgument <> CType(rptPatientLinking.Items(intIndex).FindControl("hidPatientNo"), System.Web.UI.HtmlControls.HtmlInputHidden).Value Then
-                                drOrdersAvl("IsRemoved") = CType(rptPatientLinking.Items(intIndex).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
+                                drPatient("IsRemoved") = CType(rptPatientLinking.Items(intIndex).FindControl("hidIsRemoved"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
                             Else
-                                drOrdersAvl("IsRemoved") = "Y"
+                                drPatient("IsRemoved") = "Y"
                             End If
-                            dsOrdersAvl.Rows.Add(drOrdersAvl)
+                            dtPatients.Rows.Add(drPatient)
 
                         End If
                     Next
 
-                    rptPatientLinking.DataSource = dsOrdersAvl
+                    rptPatientLinking.DataSource = dtPatients
                     rptPatientLinking.DataBind()
                     RunScript("$('#rptPatientLinking_imgAdd').attr('disabled','disabled');", False)
                 End With
